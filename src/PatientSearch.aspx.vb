@@ -9,7 +9,7 @@ Imports System.Web.UI.WebControls
 Imports System.Web.UI.HtmlControls
 
 
-Partial Class Insurance_PatientSearch
+Partial Public Class Insurance_PatientSearch
     Inherits System.Web.UI.Page
 
     Dim _genFun As New GenFunction
@@ -102,7 +102,7 @@ Partial Class Insurance_PatientSearch
 
             Catch ex As Exception
                 _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
-                Response.Redirect("ErrorForm.aspx?Message=Failed to Load Search Appointment Details.")
+                Response.Redirect("../ErrorForm.aspx?Message=Failed to Load Search Appointment Details.")
             Finally
                 DtDoct.Dispose()
                 DtAppt.Dispose()
@@ -222,6 +222,7 @@ Partial Class Insurance_PatientSearch
                 sStr = "<span style='color: rgb(192, 124, 0); font: initial; font-size:xx-large;'>Insurance Details Not Found</span>"
 
             End If
+            RunScript("ShowPolicies('" & HttpUtility.JavaScriptStringEncode(sStr) & "');")
 
 
         Catch ex As Exception

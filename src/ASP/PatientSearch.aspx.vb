@@ -6,56 +6,7 @@ Imports System.Web.UI.WebControls
 Namespace ASP
 Public Class insurance_patientsearch_aspx
     Inherits Global.Insurance_PatientSearch
-
-    Protected WithEvents divPatientTitle As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-    Protected WithEvents ScriptManager1 As Global.System.Web.UI.ScriptManager
-    Protected WithEvents CallingPageDivs As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-    Protected WithEvents lblRecNo As Global.System.Web.UI.WebControls.Label
-    Protected WithEvents txtSearchPatientID As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents hdnIpCuCode As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-    Protected WithEvents hdnIPNumber As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-    Protected WithEvents hdnApprCode As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-    Protected WithEvents hdnApprDate As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-    Protected WithEvents hdnBillType As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-    Protected WithEvents hdnSchemeCode As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-    Protected WithEvents hdnOldSchemeCode As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-    Protected WithEvents hdnInsSlno As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-    Protected WithEvents txtSearchMobile As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents txtSearchFullName As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents txtSearchGender As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents btnLoadPolicy As Global.System.Web.UI.WebControls.Button
-    Protected WithEvents hdnPatId As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-    Protected WithEvents checkIP As Global.System.Web.UI.HtmlControls.HtmlInputCheckBox
-    Protected WithEvents lbl_chk As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-    Protected WithEvents txtInsurance As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents hidInsCode As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-    Protected WithEvents txtSearchDOB As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents txtSearchEmail As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents txtSearchNationality As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents txtNationalId As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents btnSearch As Global.System.Web.UI.HtmlControls.HtmlInputButton
-    Protected WithEvents btnClear As Global.System.Web.UI.HtmlControls.HtmlButton
-    Protected WithEvents Span1 As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-    Protected WithEvents txtFDate As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents Span2 As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-    Protected WithEvents txtTDate As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents UpdatePanel1 As Global.System.Web.UI.UpdatePanel
-    Protected WithEvents AppSearch As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-    Protected WithEvents divLoadMessage As Global.System.Web.UI.UpdateProgress
-    Protected WithEvents grdPatients As Global.System.Web.UI.WebControls.GridView
-    Protected WithEvents DivNoContent As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-    Protected WithEvents divPatientGrid As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-    Protected WithEvents SearchListDiv As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-    Protected WithEvents divBillView As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-    Protected WithEvents ddlBill As Global.System.Web.UI.WebControls.DropDownList
-    Protected WithEvents txtcustomer As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents txtApprNo As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents ApprDate As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents txtSchemeIP As Global.System.Web.UI.HtmlControls.HtmlInputText
-    Protected WithEvents btnSaveCustomer As Global.System.Web.UI.HtmlControls.HtmlInputButton
-    Protected WithEvents UpdatePanel2 As Global.System.Web.UI.UpdatePanel
-    Protected WithEvents hdn_radiovalue As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-    Protected WithEvents form1 As Global.System.Web.UI.HtmlControls.HtmlForm
+    Implements System.Web.SessionState.IRequiresSessionState
 
     Private Shared __initialized As Boolean
     Private Shared __stringResource As Object
@@ -179,18 +130,18 @@ Public Class insurance_patientsearch_aspx
         parameterContainer.Controls(3).RenderControl(__w)
         parameterContainer.Controls(4).RenderControl(__w)
         parameterContainer.Controls(5).RenderControl(__w)
-        Me.WriteUTF8ResourceString(__w, 0, 430, True)
+        Me.WriteUTF8ResourceString(__w, 0, 854, True)
         parameterContainer.Controls(6).RenderControl(__w)
         parameterContainer.Controls(7).RenderControl(__w)
-        Me.WriteUTF8ResourceString(__w, 430, 598, True)
+        Me.WriteUTF8ResourceString(__w, 854, 60, True)
         __w.Write(Global.System.Web.HttpUtility.JavaScriptStringEncode(Request("Access")))
-        Me.WriteUTF8ResourceString(__w, 1028, 19739, True)
+        Me.WriteUTF8ResourceString(__w, 914, 26, True)
         __w.Write(Global.System.Web.HttpUtility.JavaScriptStringEncode(Request("DoCode")))
-        Me.WriteUTF8ResourceString(__w, 20767, 1528, True)
+        Me.WriteUTF8ResourceString(__w, 940, 5785, True)
         __w.Write(Global.System.Web.HttpUtility.JavaScriptStringEncode(Request("DoCode")))
-        Me.WriteUTF8ResourceString(__w, 22295, 11501, True)
+        Me.WriteUTF8ResourceString(__w, 6725, 10, True)
         __w.Write(Global.System.Web.HttpUtility.JavaScriptStringEncode(Request("SlNo")))
-        Me.WriteUTF8ResourceString(__w, 33796, 26284, True)
+        Me.WriteUTF8ResourceString(__w, 6735, 19, True)
     End Sub
 
     <DebuggerNonUserCode()>
@@ -593,10 +544,10 @@ Public Class insurance_patientsearch_aspx
     <DebuggerNonUserCode()>
     Private Sub __BuildControl__control11(ByVal __ctrl As Control)
         Dim parser As IParserAccessor = __ctrl
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(60080, 753, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(6754, 249, True))
         Dim recNoLabel As Label = __BuildControllblRecNo()
         parser.AddParsedSubObject(recNoLabel)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(60833, 381, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7003, 211, True))
         Dim patientIdText As HtmlInputText = __BuildControltxtSearchPatientID()
         parser.AddParsedSubObject(patientIdText)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            "))
@@ -668,7 +619,7 @@ Public Class insurance_patientsearch_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                        </td>" & vbCrLf & "                                         <td >" & vbCrLf & "                                              "))
         Dim clearButton As HtmlButton = __BuildControlbtnClear()
         parser.AddParsedSubObject(clearButton)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(61214, 488, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7214, 234, True))
         Dim fromSpan As HtmlGenericControl = __BuildControlSpan1()
         parser.AddParsedSubObject(fromSpan)
         parser.AddParsedSubObject(New LiteralControl("&nbsp;"))
@@ -679,7 +630,7 @@ Public Class insurance_patientsearch_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            "))
         Dim toDateText As HtmlInputText = __BuildControltxtTDate()
         parser.AddParsedSubObject(toDateText)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(61702, 826, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7448, 146, True))
     End Sub
 
     <DebuggerNonUserCode()>
@@ -1399,7 +1350,7 @@ Public Class insurance_patientsearch_aspx
     <DebuggerNonUserCode()>
     Private Sub __BuildControl__control84(ByVal __ctrl As Control)
         Dim parser As IParserAccessor = __ctrl
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(62528, 271, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7594, 21, True))
     End Sub
 
     <DebuggerNonUserCode()>
@@ -1407,7 +1358,7 @@ Public Class insurance_patientsearch_aspx
         Dim ctrl As New UpdatePanel()
         ctrl.TemplateControl = Me
         ctrl.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control84))
-        DirectCast(ctrl, IAttributeAccessor).SetAttribute("style", "height: 240px")
+        TryCast(CObj(ctrl), IAttributeAccessor)?.SetAttribute("style", "height: 240px")
         Return ctrl
     End Function
 
@@ -1524,25 +1475,25 @@ Public Class insurance_patientsearch_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    "))
         Dim searchListDivControl As HtmlGenericControl = __BuildControlSearchListDiv()
         parser.AddParsedSubObject(searchListDivControl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(62799, 686, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7615, 97, True))
         Dim innerPanel As UpdatePanel = __BuildControl__control83()
         parser.AddParsedSubObject(innerPanel)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    </div>" & vbCrLf & "                    <div id=""DivPatInfo"" class=""LGShadow LGBorder"" style=""display: none;"">" & vbCrLf & "                    </div>" & vbCrLf & "                    "))
         Dim billViewDiv As HtmlGenericControl = __BuildControldivBillView()
         parser.AddParsedSubObject(billViewDiv)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(63485, 1226, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7712, 262, True))
         Dim billList As DropDownList = __BuildControlddlBill()
         parser.AddParsedSubObject(billList)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(64711, 279, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7974, 159, True))
         Dim customerText As HtmlInputText = __BuildControltxtcustomer()
         parser.AddParsedSubObject(customerText)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(64990, 284, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(8133, 162, True))
         Dim apprNoText As HtmlInputText = __BuildControltxtApprNo()
         parser.AddParsedSubObject(apprNoText)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(65274, 284, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(8295, 164, True))
         Dim apprDateText As HtmlInputText = __BuildControlApprDate()
         parser.AddParsedSubObject(apprDateText)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(65558, 277, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(8459, 416, True))
         Dim schemeIpText As HtmlInputText = __BuildControltxtSchemeIP()
         parser.AddParsedSubObject(schemeIpText)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </td>" & vbCrLf & "                            </tr>" & vbCrLf & "                        </table>" & vbCrLf & "                        "))
@@ -1613,7 +1564,7 @@ Public Class insurance_patientsearch_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            "))
         Dim loadMessage As UpdateProgress = __BuildControldivLoadMessage()
         parser.AddParsedSubObject(loadMessage)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(65835, 320, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(8875, 13, True))
         Dim resultPanel As UpdatePanel = __BuildControlUpdatePanel2()
         parser.AddParsedSubObject(resultPanel)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            "))
@@ -1631,7 +1582,7 @@ Public Class insurance_patientsearch_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & vbCrLf & "<!DOCTYPE html PUBLIC ""-//W3C//DTD XHTML 1.0 Transitional//EN"" ""http://www.w3.org/TR/xhtml1/DTD/xhtml1-transitional.dtd"">" & vbCrLf & "<html xmlns=""http://www.w3.org/1999/xhtml"">" & vbCrLf))
         Dim head As HtmlHead = __BuildControl__control2()
         parser.AddParsedSubObject(head)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(66155, 478, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(8888, 40, True))
         Dim titleDiv As HtmlGenericControl = __BuildControldivPatientTitle()
         parser.AddParsedSubObject(titleDiv)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & vbCrLf & "    "))

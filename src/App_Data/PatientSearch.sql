@@ -1,0 +1,45 @@
+-- The database of the Insurance patient search page (SQLite). The start and the tests create
+-- App_Data/PatientSearch.db from this file when it is missing.
+
+-- The hospital, with its settings: the patient-number prefix and length, and the site path
+-- under which PatientPhoto/ is served ('' is this site's root).
+CREATE TABLE HOSPITAL (
+    HospitalName TEXT NOT NULL,
+    HospitalAddress1 TEXT, HospitalAddress2 TEXT, HospitalAddress3 TEXT, HospitalAddress4 TEXT,
+    HospitalPhone TEXT, HospitalEmail TEXT,
+    PT_PREFIX TEXT NOT NULL, PT_LENGTH INTEGER NOT NULL, WEB_IMAGE_PATH TEXT NOT NULL
+);
+INSERT INTO HOSPITAL (HospitalName, PT_PREFIX, PT_LENGTH, WEB_IMAGE_PATH) VALUES ('Hospital', 'PT', 8, '');
+
+CREATE TABLE LAB_OUTLET (HO_CODE TEXT NOT NULL, LB_CODE TEXT NOT NULL);
+
+-- The menus that each user may use, by hospital and module.
+CREATE TABLE USER_MENU (HO_CODE TEXT NOT NULL, USER_CODE TEXT NOT NULL, MODULE_CODE TEXT NOT NULL, CMENU_UNIQUEID TEXT NOT NULL);
+
+CREATE TABLE PATIENT (
+    PT_NO TEXT PRIMARY KEY, PTC_NAME TEXT NOT NULL, PTC_SEX TEXT, PTD_DOB DATE, PTC_MOBILE TEXT,
+    PTC_EMAIL TEXT, PTC_NATIONALITY TEXT, PTC_NATIONALID TEXT, PTC_PHOTO TEXT
+);
+
+-- Customers: insurance companies and TPAs.
+CREATE TABLE CUSTOMER (CU_CODE TEXT PRIMARY KEY, CUC_NAME TEXT NOT NULL);
+CREATE TABLE SCHEME (SC_CODE TEXT PRIMARY KEY, SCC_DESC TEXT NOT NULL);
+
+CREATE TABLE PATIENT_INSURANCE (
+    INS_SLNO INTEGER PRIMARY KEY, PT_NO TEXT NOT NULL, TPA_CODE TEXT, CU_CODE TEXT,
+    POLICYNAME TEXT, INS_POLICYNO TEXT, IND_PTO DATE, INC_USED TEXT
+);
+
+-- Admissions: bill type C (cash) or R (credit) and the customer who pays. A patient is admitted
+-- while IPD_DISCHARGEDT is empty; IPC_DISBILLNO is set once the discharge bill is prepared.
+CREATE TABLE IP_ADMISSION (
+    IP_NO TEXT PRIMARY KEY, PT_NO TEXT NOT NULL, HO_CODE TEXT NOT NULL, PTC_TYPE TEXT NOT NULL DEFAULT 'C',
+    CU_CODE TEXT, IPC_CUSTAPPROVALNO TEXT, IPD_CUSTAPPROVALDT DATE, DMC_SLNO TEXT, SC_CODE TEXT,
+    INS_SLNO INTEGER, IPC_DISBILLNO TEXT, IPD_DISCHARGEDT DATE
+);
+
+-- Bills of every module: OPC, OPR, IPC, PBL, BIL.
+CREATE TABLE BILL (
+    OPNO TEXT PRIMARY KEY, MODULE TEXT NOT NULL, PT_NO TEXT NOT NULL, OPDATE DATE NOT NULL,
+    DUEAMOUNT NUMERIC, NETAMOUNT NUMERIC
+);
