@@ -123,6 +123,7 @@ Partial Public Class Insurance_PatientSearch
         Dim sStr = ""
         Dim sRes As String
 
+        ObjGen.CheckSession()
         Try
 
 
@@ -154,15 +155,15 @@ Partial Public Class Insurance_PatientSearch
                     sStr = sStr & "<tr title='' >"
                     Dim tpaName As String = ""
                     If Not IsDBNull(dtIns.Rows(i)("TPANAME")) Then
-                        tpaName = StrConv(dtIns.Rows(i)("TPANAME"), VbStrConv.ProperCase)
+                        tpaName = HttpUtility.HtmlEncode(StrConv(dtIns.Rows(i)("TPANAME"), VbStrConv.ProperCase))
                     Else
                         tpaName = " "
                     End If
                     sStr = sStr & "<td>" & tpaName & "</td>"
 
-                    sStr = sStr & "<td>" & IIf(IsDBNull(dtIns.Rows(i)("INSCOMPANY")), "", StrConv(dtIns.Rows(i)("INSCOMPANY"), VbStrConv.ProperCase)) & " <input type='hidden' id='hidInsNo' value='" & dtIns.Rows(i)("INS_SLNO") & "'/><input type='hidden' id='hidIncUsed' value='" & IIf(IsDBNull(dtIns.Rows(i)("INC_USED")), "", dtIns.Rows(i)("INC_USED")) & "'/> </td>"
-                    sStr = sStr & "<td>" & IIf(IsDBNull(dtIns.Rows(i)("POLICYNAME")), "", StrConv(dtIns.Rows(i)("POLICYNAME"), VbStrConv.ProperCase)) & "</td>"
-                    sStr = sStr & "<td>" & IIf(IsDBNull(dtIns.Rows(i)("INS_POLICYNO")), "", StrConv(dtIns.Rows(i)("INS_POLICYNO"), VbStrConv.ProperCase)) & "</td>"
+                    sStr = sStr & "<td>" & If(IsDBNull(dtIns.Rows(i)("INSCOMPANY")), "", HttpUtility.HtmlEncode(StrConv(dtIns.Rows(i)("INSCOMPANY"), VbStrConv.ProperCase))) & " <input type='hidden' id='hidInsNo' value='" & dtIns.Rows(i)("INS_SLNO") & "'/><input type='hidden' id='hidIncUsed' value='" & IIf(IsDBNull(dtIns.Rows(i)("INC_USED")), "", dtIns.Rows(i)("INC_USED")) & "'/> </td>"
+                    sStr = sStr & "<td>" & If(IsDBNull(dtIns.Rows(i)("POLICYNAME")), "", HttpUtility.HtmlEncode(StrConv(dtIns.Rows(i)("POLICYNAME"), VbStrConv.ProperCase))) & "</td>"
+                    sStr = sStr & "<td>" & If(IsDBNull(dtIns.Rows(i)("INS_POLICYNO")), "", HttpUtility.HtmlEncode(StrConv(dtIns.Rows(i)("INS_POLICYNO"), VbStrConv.ProperCase))) & "</td>"
                     sStr = sStr & "<td>" & dtIns.Rows(i)("IND_PTO") & "</td>"
                     sStr = sStr & "<td><img src='../img/Edit.png' class='Edit' title='Edit insurance' style='width:20px;' /></td>"
                     sStr = sStr & "</tr>"
@@ -211,9 +212,9 @@ Partial Public Class Insurance_PatientSearch
                 sStr = sStr & "<span>Expiry date</span></th></tr>"
                 For i = 0 To dtIns.Rows.Count - 1
                     sStr = sStr & "<tr title='Click on  the row to select insurance' >"
-                    sStr = sStr & "<td>" & dtIns.Rows(i)("INSCOMPANY") & " <input type='hidden' id='hidInsNo' value='" & dtIns.Rows(i)("INS_SLNO") & "'/> </td>"
-                    sStr = sStr & "<td>" & dtIns.Rows(i)("POLICYNAME") & "</td>"
-                    sStr = sStr & "<td>" & dtIns.Rows(i)("INS_POLICYNO") & "</td>"
+                    sStr = sStr & "<td>" & HttpUtility.HtmlEncode(dtIns.Rows(i)("INSCOMPANY")) & " <input type='hidden' id='hidInsNo' value='" & dtIns.Rows(i)("INS_SLNO") & "'/> </td>"
+                    sStr = sStr & "<td>" & HttpUtility.HtmlEncode(dtIns.Rows(i)("POLICYNAME")) & "</td>"
+                    sStr = sStr & "<td>" & HttpUtility.HtmlEncode(dtIns.Rows(i)("INS_POLICYNO")) & "</td>"
                     sStr = sStr & "<td>" & dtIns.Rows(i)("IND_PTO") & "</td>"
                     sStr = sStr & "</tr>"
                 Next
@@ -393,6 +394,8 @@ Partial Public Class Insurance_PatientSearch
             End If
 
         Catch ex As Exception
+            _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            RunScript("ShowError('Error','Failed to search patients')")
             dt.Dispose()
 
         End Try
@@ -626,25 +629,25 @@ Partial Public Class Insurance_PatientSearch
                 sStr = sStr & "<span>Sl#</span>"
                 sStr = sStr & "</th>"
                 sStr = sStr & "<th style='background-color: #00719a;color: white;' >"
-                sStr = sStr & "<span>Issue No</span>"
+                sStr = sStr & "<span>Bill Type</span>"
                 sStr = sStr & "</th>"
                 sStr = sStr & "<th style='background-color: #00719a;color: white;' >"
-                sStr = sStr & "<span>Issue Date</span>"
+                sStr = sStr & "<span>Bill Date</span>"
                 sStr = sStr & "</th>"
                 sStr = sStr & "<th style='background-color: #00719a;color: white;' >"
-                sStr = sStr & "<span>Item</span>"
+                sStr = sStr & "<span>Module</span>"
                 sStr = sStr & "</th>"
                 sStr = sStr & "<th style='background-color: #00719a;color: white;' >"
-                sStr = sStr & "<span>Batch</span>"
+                sStr = sStr & "<span>Bill No</span>"
                 sStr = sStr & "</th>"
                 sStr = sStr & "<th style='background-color: #00719a;color: white;' >"
-                sStr = sStr & "<span>Expiry Date</span>"
+                sStr = sStr & "<span>Patient Name</span>"
                 sStr = sStr & "</th>"
                 sStr = sStr & "<th style='background-color: #00719a;color: white;' >"
-                sStr = sStr & "<span>Qty</span>"
+                sStr = sStr & "<span>Due Amount</span>"
                 sStr = sStr & "</th>"
                 sStr = sStr & "<th style='background-color: #00719a;color: white;' >"
-                sStr = sStr & "<span>Rate</span>"
+                sStr = sStr & "<span>Net Amount</span>"
                 sStr = sStr & "</th></tr>"
                 For i As Integer = 0 To dtIss.Rows.Count - 1
                     sStr = sStr & "<tr title='Click on  the row to select Batch' onclick='getItemDetails(this);' >"
@@ -684,7 +687,7 @@ Partial Public Class Insurance_PatientSearch
 
                     End If
                     If Not IsDBNull(dtIss.Rows(i)("PatientName")) Then
-                        sStr = sStr & "<td>" & dtIss.Rows(i)("PatientName") & " </td>"
+                        sStr = sStr & "<td>" & HttpUtility.HtmlEncode(dtIss.Rows(i)("PatientName")) & " </td>"
                     Else
                         sStr = sStr & "<td></td>"
 
@@ -712,7 +715,8 @@ Partial Public Class Insurance_PatientSearch
             End If
             Return res
 
-        Catch ex As Exception
+        Catch ex As Exception When Not TypeOf ex Is System.Threading.ThreadAbortException
+            genFunc.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
             Return Nothing
         End Try
     End Function
@@ -760,7 +764,10 @@ Partial Public Class Insurance_PatientSearch
 
             Dim ApprDate As Date
             If hdnApprDate.Value.Trim <> "" Then
-                _genFun.ConvertToDate(hdnApprDate.Value, ApprDate, "dd/MM/yyyy")
+                If Not _genFun.ConvertToDate(hdnApprDate.Value, ApprDate, "dd/MM/yyyy") Then
+                    RunScript("ShowError('Warning','Invalid Date Format');")
+                    Exit Sub
+                End If
             End If
             Result = ipDisPostbll.ChangeIPCustomer(hdnIPNumber.Value, hdnPatId.Value, hdnIpCuCode.Value, hdnBillType.Value, hdnApprCode.Value.Replace("'", "''"), ApprDate, hdnSchemeCode.Value, hdnOldSchemeCode.Value, hdnInsSlno.Value)
             If Result = "1" Then
@@ -775,7 +782,7 @@ Partial Public Class Insurance_PatientSearch
 
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
-
+            RunScript("ShowError('Error','Failed to save');")
         End Try
     End Sub
 

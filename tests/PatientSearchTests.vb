@@ -46,9 +46,12 @@ Public Class PatientSearchTests
         Assert.Contains(">Session Expired.</div>", b.Html)
         _site.AddPatient("PT003001", "SIGNEDOUT BILL")
         _site.Insert("BILL", "B3001", "OPC", "PT003001", Date.Today.ToString("yyyy-MM-dd"), 0, 10)
-        response = b.CallPageMethod("BindItem", New With {.PtNo = "PT003001", .dType = "Y", .dayVal = 1})
-        Assert.Equal("/ErrorForm.aspx?Message=Session Expired.", Uri.UnescapeDataString(response.Headers.Location.OriginalString))
-        Assert.DoesNotContain("B3001", response.Content.ReadAsStringAsync().Result)
+        _site.Insert("PATIENT_INSURANCE", 3001, "PT003001", Nothing, Nothing, "SIGNEDOUT PLAN", "CARD-3", "2027-06-30", "N")
+        For Each response In {b.CallPageMethod("BindItem", New With {.PtNo = "PT003001", .dType = "Y", .dayVal = 1}),
+                              b.CallPageMethod("LoadInsPolicies", New With {.sPtNo = "PT003001"})}
+            Assert.Equal("/ErrorForm.aspx?Message=Session Expired.", Uri.UnescapeDataString(response.Headers.Location?.OriginalString))
+            Assert.DoesNotMatch("B3001|CARD-3", response.Content.ReadAsStringAsync().Result)
+        Next
     End Sub
 
     <Fact>
@@ -82,7 +85,7 @@ Public Class PatientSearchTests
     End Sub
 
     <Fact>
-    Public Sub Search_refuses_no_criteria_and_a_bad_DOB_and_says_when_nothing_matches()
+    Public Sub Search_refuses_no_criteria_and_a_bad_DOB_and_says_when_nothing_matches_or_the_search_fails()
         Dim b As Browser = SignedIn()
         b.PostBack("btnSearch")
         Assert.Contains("ShowError('Warning','Give atleast one criteria')", b.Html)
@@ -91,6 +94,10 @@ Public Class PatientSearchTests
         Assert.Empty(b.Rows)
         b.PostBack("btnSearch", "txtSearchFullName=NOBODY BY THIS NAME")
         Assert.Contains("No Patients found .", b.Html)
+        _site.AddPatient("PT005101", "BROKEN DOB", "not a date")
+        b.PostBack("btnSearch", "txtSearchFullName=BROKEN DOB")
+        Assert.Contains("ShowError('Error','Failed to search patients')", b.Html)
+        Assert.Contains("Method : SearchPatient , Exception: ", File.ReadAllText(_site.LogFile))
     End Sub
 
     <Fact>
@@ -122,7 +129,7 @@ Public Class PatientSearchTests
 
     <Fact>
     Public Sub Row_buttons_follow_the_menu_rights_and_Customer_shows_only_for_the_admitted()
-        _site.AddPatient("PT008001", "RIGHTS ADMITTED")
+        _site.AddPatient("PT008001", "RIGHTS O'BRIEN")
         _site.AddPatient("PT008002", "RIGHTS HOME")
         _site.Admit("IP8001", "PT008001", "INS81")
         _site.Insert("USER_MENU", "H1", "U8", "IN", "VIEW_PATIENTRECORD")
@@ -135,7 +142,7 @@ Public Class PatientSearchTests
         Assert.Equal(2, Text.RegularExpressions.Regex.Matches(b.Html, "value=""Lab Result""").Count)
         Assert.DoesNotContain("value=""Radiology Result""", b.Html)
         Assert.DoesNotContain("value=""Bill History""", b.Html)
-        Assert.Matches("value=""Customer""[^>]*data-ptno='PT008001' data-ipno='IP8001' data-dmcslno='DM-IP8001'", b.Html)
+        Assert.Matches("value=""Customer""[^>]*data-ptno='PT008001' data-ipno='IP8001' data-dmcslno='DM-IP8001' data-ptname='RIGHTS O&#39;BRIEN'", b.Html)
         Assert.DoesNotContain("data-ptno='PT008002' data-ipno", b.Html)
     End Sub
 
@@ -156,24 +163,26 @@ Public Class PatientSearchTests
     Public Sub View_Policies_lists_the_patients_policies()
         _site.AddPatient("PT010001", "POLICY HOLDER")
         _site.Insert("CUSTOMER", "TPA10", "FIRST TPA")
-        _site.Insert("CUSTOMER", "INS10", "ACME INSURANCE")
+        _site.Insert("CUSTOMER", "INS10", "ACME & SONS")
         _site.Insert("PATIENT_INSURANCE", 10001, "PT010001", "TPA10", "INS10", "GOLD PLAN", "CARD-10", "2027-06-30", "N")
+        _site.Insert("PATIENT_INSURANCE", 10002, "PT010001", Nothing, "INS10", Nothing, "CARD-11", "2027-07-31", "N")
         Dim b As Browser = New Browser(_site).SignIn()
         Dim html As String = b.PageMethod("LoadInsPolicies", New With {.sPtNo = "PT010001"})
-        Assert.Contains("<td>First Tpa</td><td>Acme Insurance <input type='hidden' id='hidInsNo' value='10001'/>", html)
+        Assert.Contains("<td> </td><td>Acme &amp; Sons <input type='hidden' id='hidInsNo' value='10002'/>", html)
+        Assert.Contains("<td>First Tpa</td><td>Acme &amp; Sons <input type='hidden' id='hidInsNo' value='10001'/>", html)
         Assert.Contains("<td>Gold Plan</td><td>Card-10</td><td>30/06/2027</td>", html)
         Assert.Contains("Insurance Details Not Found.", b.PageMethod("LoadInsPolicies", New With {.sPtNo = "PT010999"}))
     End Sub
 
     <Fact>
     Public Sub Bill_History_lists_the_bills_of_the_chosen_period()
-        _site.AddPatient("PT011001", "BILL HISTORY")
+        _site.AddPatient("PT011001", "BILL O'HISTORY")
         _site.Insert("BILL", "B11001", "PBL", "PT011001", Date.Today.AddDays(-3).ToString("yyyy-MM-dd"), 5, 120)
         _site.Insert("BILL", "B11002", "IPC", "PT011001", Date.Today.AddMonths(-2).ToString("yyyy-MM-dd"), 0, 900)
         Dim b As Browser = New Browser(_site).SignIn()
         Assert.Contains("id='txtValue'", b.PageMethod("BindFillItem", New Object))
         Dim html As String = b.PageMethod("BindItem", New With {.PtNo = "PT011001", .dType = "M", .dayVal = 1})
-        Assert.Contains("<td>PBL </td><td>" & Date.Today.AddDays(-3).ToString("dd/MM/yyyy") & " </td><td>Pharmacy</td><td>B11001 </td><td>BILL HISTORY </td><td>5 </td><td>120 </td>", html)
+        Assert.Contains("<td>PBL </td><td>" & Date.Today.AddDays(-3).ToString("dd/MM/yyyy") & " </td><td>Pharmacy</td><td>B11001 </td><td>BILL O&#39;HISTORY </td><td>5 </td><td>120 </td>", html)
         Assert.DoesNotContain("B11002", html)
         Assert.Contains("<td>IP</td><td>B11002 </td>", b.PageMethod("BindItem", New With {.PtNo = "PT011001", .dType = "Y", .dayVal = 1}))
         Assert.Contains("Item Details Not Found.", b.PageMethod("BindItem", New With {.PtNo = "PT011001", .dType = "D", .dayVal = 1}))
@@ -210,12 +219,12 @@ Public Class PatientSearchTests
     <Fact>
     Public Sub Policy_picker_hands_the_patients_policies_to_the_page()
         _site.AddPatient("PT014001", "POLICY PICKER")
-        _site.Insert("CUSTOMER", "INS14", "PICKED INSURANCE")
+        _site.Insert("CUSTOMER", "INS14", "PICKED & CO")
         _site.Insert("PATIENT_INSURANCE", 14001, "PT014001", Nothing, "INS14", "SILVER", "CARD-14", "2027-01-31", "N")
         Dim b As Browser = SignedIn()
         b.PostBack("btnLoadPolicy", "hdnPatId=PT014001", "btnLoadPolicy=")
         Assert.Contains("ShowPolicies('", b.Html)
-        Assert.Contains("PICKED INSURANCE \u003cinput type=\u0027hidden\u0027 id=\u0027hidInsNo\u0027 value=\u002714001\u0027/\u003e", b.Html)
+        Assert.Contains("PICKED &amp; CO \u003cinput type=\u0027hidden\u0027 id=\u0027hidInsNo\u0027 value=\u002714001\u0027/\u003e", b.Html)
     End Sub
 
     <Fact>

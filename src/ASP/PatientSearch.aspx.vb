@@ -751,7 +751,7 @@ Public Class insurance_patientsearch_aspx
     Public Sub __DataBinding__control26(ByVal sender As Object, ByVal e As EventArgs)
         Dim target As Label = DirectCast(sender, Label)
         Dim dataItemContainer As IDataItemContainer = DirectCast(target.BindingContainer, IDataItemContainer)
-        target.Text = Convert.ToString(Me.Eval("PtFullName"), CultureInfo.CurrentCulture)
+        target.Text = Convert.ToString(System.Web.HttpUtility.HtmlEncode(Me.Eval("PtFullName")), CultureInfo.CurrentCulture)
     End Sub
 
     <DebuggerNonUserCode()>
@@ -1044,7 +1044,7 @@ Public Class insurance_patientsearch_aspx
         target.SetDataBoundString(0, Convert.ToString(Me.Eval("PtNo"), CultureInfo.CurrentCulture))
         target.SetDataBoundString(1, Convert.ToString(Me.Eval("IP_NO").ToString(), CultureInfo.CurrentCulture))
         target.SetDataBoundString(2, Convert.ToString(Me.Eval("DMC_SLNO").ToString(), CultureInfo.CurrentCulture))
-        target.SetDataBoundString(3, Convert.ToString(Me.Eval("PtFullName").ToString(), CultureInfo.CurrentCulture))
+        target.SetDataBoundString(3, Convert.ToString(System.Web.HttpUtility.HtmlEncode(Me.Eval("PtFullName").ToString()), CultureInfo.CurrentCulture))
     End Sub
 
     <DebuggerNonUserCode()>
