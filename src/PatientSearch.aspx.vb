@@ -565,11 +565,10 @@ Partial Public Class Insurance_PatientSearch
             objCrit = objCrit & " AND [PTC_MOBILE]  LIKE '%" & PtMobile.Trim.Replace("'", "''") & "%' "
         End If
 
-        Return objCrit.ToString()
+        Return objCrit
     End Function
     <WebMethod()> _
    Public Shared Function BindFillItem() As String
-        Dim res As String
         Dim sStr As String = ""
         sStr = "<table id='tblIssItem' class='mdl_rigt_cntnt_table CommonTable' style='width:100%;height:100%;colour:black; border:none;'>"
         sStr = sStr & "<tr><td align='right'>Check Period</td><td align='center'>:</td>"
@@ -592,8 +591,7 @@ Partial Public Class Insurance_PatientSearch
         sStr = sStr & "</fieldset> "
         sStr = sStr & "</tr>"
         sStr = sStr & "</table>"
-        res = sStr
-        Return res
+        Return sStr
 
     End Function
     <WebMethod()> _
@@ -709,9 +707,7 @@ Partial Public Class Insurance_PatientSearch
                 sStr = sStr & "</table>"
                 res = sStr
             Else
-                Dim sStr As String = ""
-                sStr = "<div style='margin-top:10px' class='cssNoContent'>Item Details Not Found.</div>"
-                res = sStr
+                res = "<div style='margin-top:10px' class='cssNoContent'>Item Details Not Found.</div>"
             End If
             Return res
 
